@@ -42,7 +42,6 @@ Public Class PaymentForFailure
                     Dim base64EncodedBytes As Byte() = System.Convert.FromBase64String(data)
                     Dim decodedString As String = Encoding.UTF8.GetString(base64EncodedBytes)
                     Dim objErrorInfo As PatientAPI.ErrorInfo = JsonConvert.DeserializeObject(Of PatientAPI.ErrorInfo)(decodedString)
-                    Dim objerror = New PatientAPI.ErrorInfo()
                     ' InnerText HTML-encodes the gateway text, so any markup in the message is
                     ' shown as plain text.
                     lblTransactionfailure.InnerText = objErrorInfo.message ' Get Error from Payment Gateway in string Format need UI to display the error message to User
