@@ -35,7 +35,7 @@ Public Class PaymentForFailure
         If Not IsPostBack Then
             Dim data As String = Request("data")
             ' A missing or whitespace-only data value skips decoding and leaves the label empty.
-            If Not IsNothing(data) AndAlso data.Trim().Length <> "0" Then
+            If Not IsNothing(data) AndAlso data.Trim().Length <> 0 Then
                 Try
                     ' Any failure here (bad Base64, bad JSON, or a JSON null that gives Nothing)
                     ' goes to the Catch, so the label stays empty and only the log shows why.
