@@ -62,13 +62,11 @@ Namespace ASP
             Me.Head1 = head
             head.ID = "Head1"
             Dim meta As HtmlMeta = Me.__BuildControl__control2()
-            Dim title As HtmlTitle
-            Dim link As HtmlLink
             Dim accessor As IParserAccessor = DirectCast(head, IParserAccessor)
             accessor.AddParsedSubObject(meta)
-            title = Me.__BuildControl__control3()
+            Dim title As HtmlTitle = Me.__BuildControl__control3()
             accessor.AddParsedSubObject(title)
-            link = Me.__BuildControl__control4()
+            Dim link As HtmlLink = Me.__BuildControl__control4()
             accessor.AddParsedSubObject(link)
             accessor.AddParsedSubObject(New LiteralControl(vbCrLf & " <style>" & vbCrLf & "</style>" & vbCrLf & "    "))
             Return head
@@ -87,10 +85,9 @@ Namespace ASP
             Dim form As New HtmlForm()
             Me.frmPayNow = form
             form.ID = "frmPayNow"
-            Dim label As HtmlGenericControl
             Dim accessor As IParserAccessor = DirectCast(form, IParserAccessor)
             accessor.AddParsedSubObject(New LiteralControl(vbCrLf & "    <div id=""header"">" & vbCrLf & "<h1 id=""heading"" >PAYMENT</h1>" & vbCrLf & "</div>" & vbCrLf & vbCrLf & vbCrLf & vbCrLf & "<div id=""content"">" & vbCrLf & vbCrLf & "<div class=""article"">" & vbCrLf & "<h2>Payment Failed</h2>" & vbCrLf & "<div id=""payment"">" & vbCrLf & " "))
-            label = Me.__BuildControllblTransactionfailure()
+            Dim label As HtmlGenericControl = Me.__BuildControllblTransactionfailure()
             accessor.AddParsedSubObject(label)
             accessor.AddParsedSubObject(New LiteralControl("</div>" & vbCrLf & "      </div>" & vbCrLf & vbCrLf & "<div id=""footer"">" & vbCrLf & "<p id=""copyRight"">&copy; 2019 .All rights reserved.</p>" & vbCrLf & "</div>" & vbCrLf & vbCrLf & "    "))
             Return form
@@ -99,14 +96,12 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControlTree(ByVal __ctrl As mobileapp_paymentforfailure_aspx)
             Me.InitializeCulture()
-            Dim head As HtmlHead
-            Dim form As HtmlForm
             Dim accessor As IParserAccessor = DirectCast(__ctrl, IParserAccessor)
             accessor.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html PUBLIC ""-//W3C//DTD XHTML 1.0 Transitional//EN"" ""http://www.w3.org/TR/xhtml1/DTD/xhtml1-transitional.dtd"">" & vbCrLf & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf))
-            head = Me.__BuildControlHead1()
+            Dim head As HtmlHead = Me.__BuildControlHead1()
             accessor.AddParsedSubObject(head)
             accessor.AddParsedSubObject(New LiteralControl(vbCrLf & "<body>" & vbCrLf & "    "))
-            form = Me.__BuildControlfrmPayNow()
+            Dim form As HtmlForm = Me.__BuildControlfrmPayNow()
             accessor.AddParsedSubObject(form)
             accessor.AddParsedSubObject(New LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf))
         End Sub
